@@ -32,11 +32,11 @@ Public Class Form_Opcje
     Private Function Odczytaj(ByVal _Nazwa As String, ByVal _Domyslna As String) As String
         If Not JK_Rejestry.Rejestr_Czy_jest(_Nazwa) Then Zapisz(_Nazwa, _Domyslna)
         Dim w As String = JK_Rejestry.Rejestr_Odczytaj(_Nazwa).ToString()
-        Return IIf(Array.IndexOf(_Kodowane, _Nazwa) > -1, JK_Kr(w, False, ""), w)
+        Return If(Array.IndexOf(_Kodowane, _Nazwa) > -1, JK_Kr(w, False, ""), w)
     End Function
 
     Private Sub Zapisz(ByVal _Nazwa As String, ByVal _Wartosc As String)
-        JK_Rejestry.Rejestr_Zapisz(_Nazwa, IIf(Array.IndexOf(_Kodowane, _Nazwa) > -1, JK_Kr(_Wartosc, True, ""), _Wartosc))
+        JK_Rejestry.Rejestr_Zapisz(_Nazwa, If(Array.IndexOf(_Kodowane, _Nazwa) > -1, JK_Kr(_Wartosc, True, ""), _Wartosc))
     End Sub
 
     Private Sub Button_Zapisz_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_Zapisz.Click

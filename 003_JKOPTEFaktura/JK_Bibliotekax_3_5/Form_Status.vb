@@ -41,7 +41,7 @@ Public Module Module_Form_Status
         Dim rtb As RichTextBox = Form_Status_Aktualny.RTB_Opis
         rtb.SelectionStart = rtb.TextLength
         rtb.SelectionColor = IIf(_Opis.StartsWith("#C"), Color.Red, rtb.ForeColor)
-        rtb.AppendText(IIf(_Opis.StartsWith("#C"), _Opis.Substring(2), _Opis) & vbNewLine)
+        rtb.AppendText(If(_Opis.StartsWith("#C"), _Opis.Substring(2), _Opis) & vbNewLine)
         If Not Form_Status_Aktualny.Visible Then Form_Status_Aktualny.Show()
         Form_Status_Aktualny.Refresh()
     End Sub

@@ -13,11 +13,11 @@ Public Module Module_JK_Funkcje
     ''' (a built-in one when _Klucz is empty) and written as Base64.
     ''' </summary>
     Public Function JK_Kr(ByVal _Tekst As String, ByVal _Koduj As Boolean, ByVal _Klucz As String) As String
-        Dim klucz As Byte() = Text.Encoding.UTF8.GetBytes(IIf(_Klucz = "", "JK_Bibliotekax_3_5", _Klucz))
-        Dim dane As Byte() = IIf(_Koduj, Text.Encoding.UTF8.GetBytes(_Tekst), Convert.FromBase64String(_Tekst))
+        Dim klucz As Byte() = Text.Encoding.UTF8.GetBytes(If(_Klucz = "", "JK_Bibliotekax_3_5", _Klucz))
+        Dim dane As Byte() = If(_Koduj, Text.Encoding.UTF8.GetBytes(_Tekst), Convert.FromBase64String(_Tekst))
         For i As Integer = 0 To dane.Length - 1
             dane(i) = dane(i) Xor klucz(i Mod klucz.Length)
         Next
-        Return IIf(_Koduj, Convert.ToBase64String(dane), Text.Encoding.UTF8.GetString(dane))
+        Return If(_Koduj, Convert.ToBase64String(dane), Text.Encoding.UTF8.GetString(dane))
     End Function
 End Module

@@ -78,7 +78,7 @@ Public Module Module_JK_Tabele
         Try
             Using c As New SqlConnection(Connection_String())
                 c.Open()
-                Dim t As SqlTransaction = IIf(_Transakcja, c.BeginTransaction(), Nothing)
+                Dim t As SqlTransaction = If(_Transakcja, c.BeginTransaction(), Nothing)
                 Using cmd As New SqlCommand(_Polecenie, c, t)
                     cmd.ExecuteNonQuery()
                 End Using
