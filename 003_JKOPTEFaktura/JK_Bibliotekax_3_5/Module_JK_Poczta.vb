@@ -11,18 +11,25 @@ Public Module Module_JK_Poczta
                                          ByVal _Html As Boolean, ByVal _Potwierdzenie_Odczytu As Boolean, ByVal _Zalaczniki As ArrayList) As Boolean
         Try
             Using m As New MailMessage(_Od, _Do, _Temat, _Tresc)
-                m.IsBodyHtml = _Html
-                m.ReplyToList.Add(_Odpowiedz_Do)
-                If _Potwierdzenie_Odczytu Then m.Headers.Add("Disposition-Notification-To", _Od)
-                For Each z As String In _Zalaczniki
-                    m.Attachments.Add(New Attachment(z))
-                Next
-                Dim s As New SmtpClient(JK_Rejestry.Rejestr_Odczytaj("SMTP_Serwer").ToString(), CInt(JK_Rejestry.Rejestr_Odczytaj("SMTP_Port").ToString()))
-                s.EnableSsl = (JK_Rejestry.Rejestr_Odczytaj("SMTP_SSL <Tak/Nie>").ToString().Trim().ToUpper() = "TAK")
-                If JK_Rejestry.Rejestr_Odczytaj("SMTP_Uzytkownik").ToString() <> "" Then
-                    s.Credentials = New NetworkCredential(JK_Rejestry.Rejestr_Odczytaj("SMTP_Uzytkownik").ToString(), JK_Kr(JK_Rejestry.Rejestr_Odczytaj("SMTP_Haslo").ToString(), False, ""))
-                End If
-                s.Send(m)
+                Try
+                    m.IsBodyHtml = _Html
+                    m.ReplyToList.Add(_Odpowiedz_Do)
+                    If _Potwierdzenie_Odczytu Then m.Headers.Add("Disposition-Notification-To", _Od)
+                    For Each z As String In _Zalaczniki
+                        m.Attachments.Add(New Attachment(z))
+                    Next
+                    Dim s As New SmtpClient(JK_Rejestry.Rejestr_Odczytaj("SMTP_Serwer").ToString(), CInt(JK_Rejestry.Rejestr_Odczytaj("SMTP_Port").ToString()))
+                    s.EnableSsl = (JK_Rejestry.Rejestr_Odczytaj("SMTP_SSL <Tak/Nie>").ToString().Trim().ToUpper() = "TAK")
+                    If JK_Rejestry.Rejestr_Odczytaj("SMTP_Uzytkownik").ToString() <> "" Then
+                        s.Credentials = New NetworkCredential(JK_Rejestry.Rejestr_Odczytaj("SMTP_Uzytkownik").ToString(), JK_Kr(JK_Rejestry.Rejestr_Odczytaj("SMTP_Haslo").ToString(), False, ""))
+                    End If
+                    s.Send(m)
+                Finally
+                    ' Mono's MailMessage.Dispose leaves the attachment files open.
+                    For Each a As Attachment In m.Attachments
+                        a.Dispose()
+                    Next
+                End Try
             End Using
             Form_Status_Dodaj_Opis("Wysłano pocztę do: " & _Do)
             Return True
