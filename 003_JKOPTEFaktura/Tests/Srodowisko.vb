@@ -122,3 +122,19 @@ Public Class Srodowisko
         Next
     End Sub
 End Class
+
+''' <summary>Each test starts Form1 on fresh data and closes it after.</summary>
+Public MustInherit Class Z_Form1
+    Protected f As Form1
+
+    <SetUp>
+    Public Sub Przed()
+        Srodowisko.Od_Nowa()
+        f = Srodowisko.Uruchom()
+    End Sub
+
+    <TearDown>
+    Public Sub Po()
+        f.Dispose()
+    End Sub
+End Class

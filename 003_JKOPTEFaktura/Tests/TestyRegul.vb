@@ -5,18 +5,7 @@ Imports JKOPTEFaktura.Tests.Srodowisko
 ''' <summary>The rules the jobs rest on and their error paths.</summary>
 <TestFixture>
 Public Class TestyRegul
-    Private f As Form1
-
-    <SetUp>
-    Public Sub Przed()
-        Od_Nowa()
-        f = Uruchom()
-    End Sub
-
-    <TearDown>
-    Public Sub Po()
-        f.Dispose()
-    End Sub
+    Inherits Z_Form1
 
     Private Function Zaznaczenie(ByVal wiersz As Integer) As Object
         Return Kontrolka(Of DataGridView)(f, "DGV_Dok").Rows(wiersz).Cells(1).Value

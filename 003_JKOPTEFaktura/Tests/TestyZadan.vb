@@ -5,18 +5,7 @@ Imports JKOPTEFaktura.Tests.Srodowisko
 ''' <summary>One test a job of Form1, run through its controls as a user runs it.</summary>
 <TestFixture>
 Public Class TestyZadan
-    Private f As Form1
-
-    <SetUp>
-    Public Sub Przed()
-        Od_Nowa()
-        f = Uruchom()
-    End Sub
-
-    <TearDown>
-    Public Sub Po()
-        f.Dispose()
-    End Sub
+    Inherits Z_Form1
 
     <Test>
     Public Sub Start_pokazuje_wersje_demo_i_dokumenty_do_wyslania()

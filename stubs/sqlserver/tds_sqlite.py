@@ -41,33 +41,30 @@ def open_db():
     return db
 
 
-def matching_paren(sql, start):
-    """Index of the ')' that closes the '(' at start."""
-    depth, i, quoted = 0, start, False
-    while i < len(sql):
-        c = sql[i]
+def walk(text, start=0):
+    """Yields (index, char, depth) for the characters outside quotes; depth counts the open '('."""
+    depth, quoted = 0, False
+    for i in range(start, len(text)):
+        c = text[i]
         if c == "'":
             quoted = not quoted
-        elif not quoted and c == '(':
-            depth += 1
-        elif not quoted and c == ')':
-            depth -= 1
-            if depth == 0:
-                return i
-        i += 1
+        elif not quoted:
+            depth += (c == '(') - (c == ')')
+            yield i, c, depth
+
+
+def matching_paren(sql, start):
+    """Index of the ')' that closes the '(' at start."""
+    for i, c, depth in walk(sql, start):
+        if c == ')' and depth == 0:
+            return i
     raise sqlite3.OperationalError('Incorrect syntax: unbalanced parentheses')
 
 
 def split_args(text):
-    depth, quoted, parts, last = 0, False, [], 0
-    for i, c in enumerate(text):
-        if c == "'":
-            quoted = not quoted
-        elif not quoted and c == '(':
-            depth += 1
-        elif not quoted and c == ')':
-            depth -= 1
-        elif not quoted and depth == 0 and c == ',':
+    parts, last = [], 0
+    for i, c, depth in walk(text):
+        if c == ',' and depth == 0:
             parts.append(text[last:i])
             last = i + 1
     return parts + [text[last:]]
