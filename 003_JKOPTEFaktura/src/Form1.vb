@@ -159,6 +159,7 @@ Public Class Form1
         Dim reader As New StreamReader(JK_LastChar(My.Application.Info.DirectoryPath, "\") & "StopkaEmail.txt")
         Dim line As String = ""
         StopkaEmail = reader.ReadToEnd()
+        reader.Close()
     End Sub
 
     ''' <summary>
@@ -169,6 +170,7 @@ Public Class Form1
         Dim reader As New StreamReader(JK_LastChar(My.Application.Info.DirectoryPath, "\") & "sql.txt")
         Dim sql As String = ""
         sql = reader.ReadToEnd()
+        reader.Close()
         Dim cmd As String = ""
 
         cmd = ""

@@ -57,6 +57,8 @@ Module GenerujDokumenty
             Else
                 Form_Status_Dodaj_Opis("#CBłąd: " & ex.Message)
             End If
+            ' The lock is released and the working folder restored, so a retry starts clean.
+            Wylogowanie()
         End Try
 
     End Function
