@@ -87,7 +87,7 @@ Public Class Form1
             ' Setting Checked raises CheckBox1_CheckedChanged, which returns at once because _load
             ' is still True. The stored flag is not written back, and the timers are set below
             ' instead.
-            CheckBox1.Checked = IIf((JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Automat") = 1), True, False)
+            CheckBox1.Checked = (JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Automat") = 1)
         End If
         ' Must stay after the controls are restored. From here on the change handlers save to the
         ' registry and reset the timers.
@@ -157,7 +157,6 @@ Public Class Form1
     Private Sub wczytaj_stopkeEmail()
         ' Create instance of StreamReader.
         Dim reader As New StreamReader(JK_LastChar(My.Application.Info.DirectoryPath, "\") & "StopkaEmail.txt")
-        Dim line As String = ""
         StopkaEmail = reader.ReadToEnd()
         reader.Close()
     End Sub
@@ -168,12 +167,9 @@ Public Class Form1
     ''' </summary>
     Private Sub sprawdz_tabele()
         Dim reader As New StreamReader(JK_LastChar(My.Application.Info.DirectoryPath, "\") & "sql.txt")
-        Dim sql As String = ""
-        sql = reader.ReadToEnd()
+        Dim sql As String = reader.ReadToEnd()
         reader.Close()
         Dim cmd As String = ""
-
-        cmd = ""
         cmd &= "IF not EXISTS (SELECT * FROM sys.objects WHERE object_id = OBJECT_ID(N'[dbo].[JK_OPT_E_Faktura]') AND type in (N'U'))" & vbNewLine
         cmd &= "begin" & vbNewLine
         cmd &= sql & vbNewLine
@@ -256,8 +252,7 @@ Public Class Form1
                     ' The buffer cell holds '(B)' or '' from the query. A buffered document is
                     ' sent only when _Bufor is set.
                     If (_Bufor = True Or dr.Cells("DGV_Dok_Bufor").Value = "") Then
-                        Dim lista_email As String
-                        lista_email = dr.Cells("DGV_Dok_email").Value
+                        Dim lista_email As String = dr.Cells("DGV_Dok_email").Value
 
                         If (lista_email.Trim() <> "") Then
                             ' Year and month come from the document date: a date in month 6 gives
@@ -281,64 +276,64 @@ Public Class Form1
                                 End Try
 
                                 If (pos > -1) Then
-                                    Dim _null As Boolean = False
-                                    Dim Param_dopusowy As New ArrayList
+                                    Dim _typ_rozpoznany As Boolean = False
+                                    Dim Param_wydruku As New ArrayList
                                     Dim _Typ As String = dr.Cells("DGV_Dok_TrN_Korekta").Value.ToString().Trim()
                                     ' TrN_Korekta 0 to 3 selects the print setting. Only this loop
-                                    ' guards with _null, so here an unknown value skips the row
+                                    ' guards with _typ_rozpoznany, so here an unknown value skips the row
                                     ' entirely.
-                                    If (_Typ = CStr(0)) Then
+                                    If (_Typ = "0") Then
                                         'faktura zwykła - normalna faktura
                                         Typ_ID_Wydruku = Wydr_FA.Trim().Split("#")
-                                        Param_dopusowy.Add(New String() {"CDN_APLIKACJA", "JK_OPT_E_Faktura"})
+                                        Param_wydruku.Add(New String() {"CDN_APLIKACJA", "JK_OPT_E_Faktura"})
                                         ' Normal invoices get a fixed set of print parameters
                                         ' here, and only IDENTYFIKATOR varies per row. The
                                         ' send-all and re-send paths pass an empty list for normal
                                         ' invoices.
-                                        Param_dopusowy.Add(New Object() {"CDN_DATANAWYDRUKU", CDate("2017-06-01 00:00:00")})
-                                        Param_dopusowy.Add(New String() {"CDN_FMIASTO2", "00-000 Miasto"})
-                                        Param_dopusowy.Add(New String() {"CDN_FNIPNR", "000-00-00-000"})
-                                        Param_dopusowy.Add(New String() {"CDN_FNIPBEZKRESEK", "0000000000"})
-                                        Param_dopusowy.Add(New String() {"CDN_FULICA2", "Przykładowa 1"})
-                                        Param_dopusowy.Add(New String() {"CDN_FIRMA4", "Firma Przykładowa Sp. z o.o."})
-                                        Param_dopusowy.Add(New String() {"CDN_FIRMA5", ""})
-                                        Param_dopusowy.Add(New String() {"CDN_FIRMA6", ""})
-                                        Param_dopusowy.Add(New String() {"CDN_NRKOPII", "0"})
-                                        Param_dopusowy.Add(New String() {"CDN_OPERATOR", "Administrator"})
-                                        Param_dopusowy.Add(New String() {"CDN_TYTULFAKTURYKRAJOWEJ", "Faktura VAT"})
-                                        Param_dopusowy.Add(New Object() {"DRUKUJ ZAPŁACONO GOTÓWKĄ", False})
-                                        Param_dopusowy.Add(New Object() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value})
-                                        _null = True
-                                    ElseIf (_Typ = CStr(1)) Then
+                                        Param_wydruku.Add(New Object() {"CDN_DATANAWYDRUKU", CDate("2017-06-01 00:00:00")})
+                                        Param_wydruku.Add(New String() {"CDN_FMIASTO2", "00-000 Miasto"})
+                                        Param_wydruku.Add(New String() {"CDN_FNIPNR", "000-00-00-000"})
+                                        Param_wydruku.Add(New String() {"CDN_FNIPBEZKRESEK", "0000000000"})
+                                        Param_wydruku.Add(New String() {"CDN_FULICA2", "Przykładowa 1"})
+                                        Param_wydruku.Add(New String() {"CDN_FIRMA4", "Firma Przykładowa Sp. z o.o."})
+                                        Param_wydruku.Add(New String() {"CDN_FIRMA5", ""})
+                                        Param_wydruku.Add(New String() {"CDN_FIRMA6", ""})
+                                        Param_wydruku.Add(New String() {"CDN_NRKOPII", "0"})
+                                        Param_wydruku.Add(New String() {"CDN_OPERATOR", "Administrator"})
+                                        Param_wydruku.Add(New String() {"CDN_TYTULFAKTURYKRAJOWEJ", "Faktura VAT"})
+                                        Param_wydruku.Add(New Object() {"DRUKUJ ZAPŁACONO GOTÓWKĄ", False})
+                                        Param_wydruku.Add(New Object() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value})
+                                        _typ_rozpoznany = True
+                                    ElseIf (_Typ = "1") Then
                                         'Korekta ilości
                                         Typ_ID_Wydruku = Wydr_FA_korekta_ilosci.Trim().Split("#")
                                         ' Corrections pass the TrN_ZwrId cell as IDENTYFIKATOR_FA
                                         ' and the row's own ID as IDENTYFIKATOR.
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
-                                        _null = True
-                                    ElseIf (_Typ = CStr(2)) Then
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
+                                        _typ_rozpoznany = True
+                                    ElseIf (_Typ = "2") Then
                                         'Korekta wartości
                                         Typ_ID_Wydruku = Wydr_FA_korekta_wartości.Trim().Split("#")
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
-                                        _null = True
-                                    ElseIf (_Typ = CStr(3)) Then
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
+                                        _typ_rozpoznany = True
+                                    ElseIf (_Typ = "3") Then
                                         'Korekta VAT
                                         Typ_ID_Wydruku = Wydr_FA_korekta_VAT.Trim().Split("#")
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
-                                        _null = True
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
+                                        _typ_rozpoznany = True
                                     Else
-                                        JK_Komunikat(_Tlo.Komunikat, _Ikona.Information, "Uwaga", "Błędny Typ wydruku (pozycja w KNF " & pos & " z " & filtr_dokumentow.ToString() & ")!", "", _Button_Ikona.Brak, "", _Button_Ikona.OK, True)
+                                        JK_Komunikat(_Tlo.Komunikat, _Ikona.Information, "Uwaga", "Błędny Typ wydruku (pozycja w KNF " & pos & " z " & filtr_dokumentow & ")!", "", _Button_Ikona.Brak, "", _Button_Ikona.OK, True)
                                     End If
-                                    If (_null = True) Then
+                                    If (_typ_rozpoznany = True) Then
                                         czy_wyslac_faktura = False
                                         If (InStr(dr.Cells("DGV_Dok_Typ").Value, "PDF") > 0) Then
                                             ' Runs only when Typ contains "PDF", that is "PDF" or
                                             ' "PDF/XML". The result decides whether the file is
                                             ' attached.
-                                            czy_wyslac_faktura = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(IIf(Typ_ID_Wydruku(0) = "0", True, False), CInt(Typ_ID_Wydruku(1)), "TrN_TrNID = " & dr.Cells("DGV_Dok_ID").Value.ToString().Trim(), sciezka_wydrukow2 & dr.Cells("DGV_Dok_Dokument").Value.ToString().Trim().Replace("/", "_") & ".pdf", Param_dopusowy)
+                                            czy_wyslac_faktura = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(Typ_ID_Wydruku(0) = "0", CInt(Typ_ID_Wydruku(1)), "TrN_TrNID = " & dr.Cells("DGV_Dok_ID").Value.ToString().Trim(), sciezka_wydrukow2 & dr.Cells("DGV_Dok_Dokument").Value.ToString().Trim().Replace("/", "_") & ".pdf", Param_wydruku)
                                         End If
 
                                         czy_wyslac_faktura_xml = False
@@ -437,8 +432,7 @@ Public Class Form1
 
             For Each dr As DataGridViewRow In DGV_Dok.Rows
                 If (_Bufor = True Or dr.Cells("DGV_Dok_Bufor").Value = "") Then
-                    Dim lista_email As String
-                    lista_email = dr.Cells("DGV_Dok_email").Value
+                    Dim lista_email As String = dr.Cells("DGV_Dok_email").Value
 
                     If (lista_email.Trim() <> "") Then
                         sciezka_wydrukow2 = Ustal_Katalog_Zapisu(sciezka_wydrukow, Format(CDate(dr.Cells("DGV_Dok_Data").Value.ToString().Trim()), "yyyy"), Format(CDate(dr.Cells("DGV_Dok_Data").Value.ToString().Trim()), "MM"))
@@ -454,34 +448,34 @@ Public Class Form1
                             End Try
 
                             If (pos > -1) Then
-                                Dim Param_dopusowy As New ArrayList
+                                Dim Param_wydruku As New ArrayList
                                 Dim _Typ As String = dr.Cells("DGV_Dok_TrN_Korekta").Value.ToString().Trim()
-                                If (_Typ = CStr(0)) Then
+                                If (_Typ = "0") Then
                                     'faktura zwykła
 
                                     Typ_ID_Wydruku = Wydr_FA.Trim().Split("#")
-                                ElseIf (_Typ = CStr(1)) Then
+                                ElseIf (_Typ = "1") Then
                                     'Korekta ilości
                                     Typ_ID_Wydruku = Wydr_FA_korekta_ilosci.Trim().Split("#")
-                                    Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
-                                    Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
-                                ElseIf (_Typ = CStr(2)) Then
+                                    Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
+                                    Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
+                                ElseIf (_Typ = "2") Then
                                     'Korekta wartości
                                     Typ_ID_Wydruku = Wydr_FA_korekta_wartości.Trim().Split("#")
-                                    Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
-                                    Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
-                                ElseIf (_Typ = CStr(3)) Then
+                                    Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
+                                    Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
+                                ElseIf (_Typ = "3") Then
                                     'Korekta VAT
                                     Typ_ID_Wydruku = Wydr_FA_korekta_VAT.Trim().Split("#")
-                                    Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
-                                    Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
+                                    Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Dok_TrN_ZwrId").Value.ToString().Trim()})
+                                    Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Dok_ID").Value.ToString().Trim()})
                                 Else
-                                    JK_Komunikat(_Tlo.Komunikat, _Ikona.Information, "Uwaga", "Błędny Typ wydruku (pozycja w KNF " & pos & " z " & filtr_dokumentow.ToString() & ")!", "", _Button_Ikona.Brak, "", _Button_Ikona.OK, True)
+                                    JK_Komunikat(_Tlo.Komunikat, _Ikona.Information, "Uwaga", "Błędny Typ wydruku (pozycja w KNF " & pos & " z " & filtr_dokumentow & ")!", "", _Button_Ikona.Brak, "", _Button_Ikona.OK, True)
                                 End If
 
                                 czy_wyslac_faktura = False
                                 If (InStr(dr.Cells("DGV_Dok_Typ").Value, "PDF") > 0) Then
-                                    czy_wyslac_faktura = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(IIf(Typ_ID_Wydruku(0) = "0", True, False), CInt(Typ_ID_Wydruku(1)), "TrN_TrNID = " & dr.Cells("DGV_Dok_ID").Value.ToString().Trim(), sciezka_wydrukow2 & dr.Cells("DGV_Dok_Dokument").Value.ToString().Trim().Replace("/", "_") & ".pdf", Param_dopusowy)
+                                    czy_wyslac_faktura = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(Typ_ID_Wydruku(0) = "0", CInt(Typ_ID_Wydruku(1)), "TrN_TrNID = " & dr.Cells("DGV_Dok_ID").Value.ToString().Trim(), sciezka_wydrukow2 & dr.Cells("DGV_Dok_Dokument").Value.ToString().Trim().Replace("/", "_") & ".pdf", Param_wydruku)
                                 End If
                                 czy_wyslac_faktura_xml = False
                                 If (InStr(dr.Cells("DGV_Dok_Typ").Value, "XML") > 0) Then
@@ -550,8 +544,7 @@ Public Class Form1
 
                 If (dr.Cells("DGV_Wyslane_Check").Value = True) Then
                     If (_Bufor = True Or dr.Cells("DGV_Wyslane_Bufor").Value = "") Then
-                        Dim lista_email As String
-                        lista_email = dr.Cells("DGV_Wyslane_email").Value
+                        Dim lista_email As String = dr.Cells("DGV_Wyslane_email").Value
 
                         If (lista_email.Trim() <> "") Then
                             sciezka_wydrukow2 = Ustal_Katalog_Zapisu(sciezka_wydrukow, Format(CDate(dr.Cells("DGV_Wyslane_Data").Value.ToString().Trim()), "yyyy"), Format(CDate(dr.Cells("DGV_Wyslane_Data").Value.ToString().Trim()), "MM"))
@@ -567,28 +560,28 @@ Public Class Form1
                                 End Try
 
                                 If (pos > -1) Then
-                                    Dim Param_dopusowy As New ArrayList
+                                    Dim Param_wydruku As New ArrayList
                                     Dim _Typ As String = dr.Cells("DGV_Wyslane_TrN_Korekta").Value.ToString().Trim()
-                                    If (_Typ = CStr(0)) Then
+                                    If (_Typ = "0") Then
                                         'faktura zwykła
                                         Typ_ID_Wydruku = Wydr_FA.Trim().Split("#")
-                                    ElseIf (_Typ = CStr(1)) Then
+                                    ElseIf (_Typ = "1") Then
                                         'Korekta ilości
                                         Typ_ID_Wydruku = Wydr_FA_korekta_ilosci.Trim().Split("#")
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Wyslane_TrN_ZwrId").Value.ToString().Trim()})
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim()})
-                                    ElseIf (_Typ = CStr(2)) Then
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Wyslane_TrN_ZwrId").Value.ToString().Trim()})
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim()})
+                                    ElseIf (_Typ = "2") Then
                                         'Korekta wartości
                                         Typ_ID_Wydruku = Wydr_FA_korekta_wartości.Trim().Split("#")
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Wyslane_TrN_ZwrId").Value.ToString().Trim()})
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim()})
-                                    ElseIf (_Typ = CStr(3)) Then
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Wyslane_TrN_ZwrId").Value.ToString().Trim()})
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim()})
+                                    ElseIf (_Typ = "3") Then
                                         'Korekta VAT
                                         Typ_ID_Wydruku = Wydr_FA_korekta_VAT.Trim().Split("#")
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Wyslane_TrN_ZwrId").Value.ToString().Trim()})
-                                        Param_dopusowy.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim()})
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR_FA", dr.Cells("DGV_Wyslane_TrN_ZwrId").Value.ToString().Trim()})
+                                        Param_wydruku.Add(New String() {"IDENTYFIKATOR", dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim()})
                                     Else
-                                        JK_Komunikat(_Tlo.Komunikat, _Ikona.Information, "Uwaga", "Błędny Typ wydruku (pozycja w KNF " & pos & " z " & filtr_dokumentow.ToString() & ")!", "", _Button_Ikona.Brak, "", _Button_Ikona.OK, True)
+                                        JK_Komunikat(_Tlo.Komunikat, _Ikona.Information, "Uwaga", "Błędny Typ wydruku (pozycja w KNF " & pos & " z " & filtr_dokumentow & ")!", "", _Button_Ikona.Brak, "", _Button_Ikona.OK, True)
                                     End If
 
                                     czy_wyslac_faktura = False
@@ -597,7 +590,7 @@ Public Class Form1
                                     ' format.
                                     If (System.IO.File.Exists(sciezka_wydrukow2 & dr.Cells("DGV_Wyslane_Dokument").Value.ToString().Trim().Replace("/", "_") & ".pdf") = False) Then
                                         If (InStr(dr.Cells("DGV_Wyslane_Typ").Value, "PDF") > 0) Then
-                                            czy_wyslac_faktura = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(IIf(Typ_ID_Wydruku(0) = "0", True, False), CInt(Typ_ID_Wydruku(1)), "TrN_TrNID = " & dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim(), sciezka_wydrukow2 & dr.Cells("DGV_Wyslane_Dokument").Value.ToString().Trim().Replace("/", "_") & ".pdf", Param_dopusowy)
+                                            czy_wyslac_faktura = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(Typ_ID_Wydruku(0) = "0", CInt(Typ_ID_Wydruku(1)), "TrN_TrNID = " & dr.Cells("DGV_Wyslane_ID").Value.ToString().Trim(), sciezka_wydrukow2 & dr.Cells("DGV_Wyslane_Dokument").Value.ToString().Trim().Replace("/", "_") & ".pdf", Param_wydruku)
                                         End If
                                     Else
                                         czy_wyslac_faktura = True
@@ -739,8 +732,7 @@ Public Class Form1
         ' Timer2 ticks every 500 ms, so __czas falls by 2 per real second. It only feeds the
         ' status text; Timer1 does the actual interval firing.
         __czas -= 1
-        If (CheckBox2.Checked = False) Then
-        Else
+        If (CheckBox2.Checked = True) Then
             ' Matches only during second :00 of the chosen minute. A 500 ms tick normally falls
             ' inside that second, but one delayed past it, for instance while the UI is busy,
             ' skips that day's run. Timer1_Tick stops Timer2 for the length of the run.
@@ -750,15 +742,10 @@ Public Class Form1
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim p As String = TSL_Status.Text
         Me.Refresh()
         TS_Lewy.Refresh()
         ' Both timers are stopped before the run, because Application.DoEvents inside the send
         ' loop would otherwise let further ticks start a second run.
-        Timer1.Enabled = False
-        Timer2.Enabled = False
-
-        TS_Lewy.Refresh()
         Timer1.Enabled = False
         Timer2.Enabled = False
 
