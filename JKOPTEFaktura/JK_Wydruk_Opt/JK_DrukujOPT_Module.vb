@@ -20,7 +20,7 @@ Public Module JK_DrukujOPT_Module
             _katalog = Environment.CurrentDirectory
             Environment.CurrentDirectory = JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj_Sciezka_Optima
             Application.LockApp(513, 5000)
-            Login = Application.Login(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Operator"), JK_Bibliotekax_3_5.Module_JK_Funkcje.JK_Kr(CStr(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Haslo")), False, ""), Replace(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza"), "CDN_", ""))
+            Login = Application.Login(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Operator"), JK_Bibliotekax_3_5.Module_JK_Funkcje.JK_Kr(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Haslo"), False, ""), Replace(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza"), "CDN_", ""))
             Form_Status_Dodaj_Opis("Logowanie do wydruków Opt!my poprawne.")
             Return Login
         Catch ex As Exception

@@ -2,7 +2,7 @@ Imports System.IO
 Imports JK_OPT_E_Faktura
 Imports JKOPTEFaktura.Tests.Srodowisko
 
-''' <summary>The rules the jobs rest on and their error paths.</summary>
+''' <summary>The rules the tasks rest on and their error paths.</summary>
 <TestFixture>
 Public Class TestyRegul
     Inherits Z_Form1

@@ -2,7 +2,7 @@ Imports System.IO
 Imports JK_OPT_E_Faktura
 Imports JKOPTEFaktura.Tests.Srodowisko
 
-''' <summary>One test a job of Form1, run through its controls as a user runs it.</summary>
+''' <summary>One test per task of Form1, run through its controls as a user runs it.</summary>
 <TestFixture>
 Public Class TestyZadan
     Inherits Z_Form1

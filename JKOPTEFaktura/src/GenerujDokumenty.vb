@@ -38,7 +38,7 @@ Module GenerujDokumenty
             Application.LockApp(513, 5000)
             ' Every "CDN_" is stripped from the stored database name, e.g. "CDN_Firma" becomes
             ' "Firma".
-            Login = Application.Login(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Operator"), JK_Bibliotekax_3_5.Module_JK_Funkcje.JK_Kr(CStr(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Haslo")), False, ""), Replace(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza"), "CDN_", ""))
+            Login = Application.Login(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Operator"), JK_Bibliotekax_3_5.Module_JK_Funkcje.JK_Kr(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Nakladka_Haslo"), False, ""), Replace(JK_Bibliotekax_3_5.JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza"), "CDN_", ""))
 
             Form_Status_Dodaj_Opis("Logowanie do Opt!my poprawne.")
             Form_Status_Dodaj_Opis("Otwieram sesję...")
@@ -90,10 +90,10 @@ Module GenerujDokumenty
                 Form_Status_Dodaj_Opis("Generuję plik XML: " & _sciezka)
 
                 Dim xml As OP_DBIMPLib.DokumentHaMagXml
-                Dim login3 As Object = Sesja.Login
-                xml = login3.CreateObject("DBImp.DokumentHaMagXml")
+                Dim login_sesji As Object = Sesja.Login
+                xml = login_sesji.CreateObject("DBImp.DokumentHaMagXml")
                 ' The importer is given the session's login before saving.
-                xml.Login = login3
+                xml.Login = login_sesji
                 xml.ZapiszXml(_TrN_TrNID, _sciezka, "")
                 Generuj_XML = True
 
